@@ -11,8 +11,8 @@ Public Class FormTests
         End If
     End Sub
 
-    ' Runs start while a timer hands each form that opens meanwhile to handle, once; handle must
-    ' close it, or close one that it opens, so that a dialog or a message box ends.
+    ' Runs start while a timer hands each form that opens meanwhile to handle, once; handle closes
+    ' it, so that a dialog or a message box that start waits on ends.
     Private Shared Sub WhileOpen(ByVal start As Action, ByVal handle As Action(Of Form))
         Dim seen As New List(Of Form)(Application.OpenForms.Cast(Of Form)())
         Dim timer As New Timer With {.Interval = 200}
