@@ -49,13 +49,8 @@ Public Class clsMyUtils
             ' closed it.
             adp.Dispose()
             Return dsNew
-        Catch oleExcept As System.Data.SqlClient.SqlException
-            'create an error object if errors occur
-            Dim oleErr As System.Data.SqlClient.SqlException
-
-            'assign the sql exception to the sql error object
-            oleErr = oleExcept
-            Throw oleErr
+        Catch sqlExcept As System.Data.SqlClient.SqlException
+            Throw sqlExcept
         Catch ex As Exception
             ' Any other failure, including an OLE DB error from Fill, ends here and the function
             ' returns Nothing.
